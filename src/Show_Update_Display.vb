@@ -108,7 +108,7 @@ Module Show_Update_Display
     ''' With a mode index counted up from 0 it returns False after the last mode. With
     ''' ENUM_CURRENT_SETTINGS (-1) it fills in the active mode instead.
     ''' </summary>
-    Public Declare Function EnumDisplaySettings Lib "user32.dll" Alias "EnumDisplaySettingsA" (ByVal deviceName As String, ByVal modeNum As Int32, ByRef devMode As DEVMODEA) As Boolean
+    Public Declare Function EnumDisplaySettings Lib "user32.dll" Alias "EnumDisplaySettingsA" (<MarshalAs(UnmanagedType.LPStr)> ByVal deviceName As String, ByVal modeNum As Int32, ByRef devMode As DEVMODEA) As Boolean
     Public Declare Function ChangeDisplaySettings Lib "User32.dll" Alias "ChangeDisplaySettingsA" (ByRef lpDevMode As DEVMODEA, <MarshalAs(UnmanagedType.U4)> ByVal dwflags As UInteger) As <MarshalAs(UnmanagedType.I4)> Int32
     Public Declare Function GetDC Lib "user32.dll" (ByVal hwnd As Integer) As Integer
     Public Declare Function GetDeviceCaps Lib "gdi32.dll" (ByVal hdc As IntPtr, ByVal nIndex As Integer) As Integer   'Alternative: System.Drawing.Graphics.GetHdc.ToInt32
