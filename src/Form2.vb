@@ -10,7 +10,7 @@ Public Class Form2
         ListBox1.Items.AddRange(Show_Update_Display.GetSizes_Bits_Hertz(""))
         ' Item 0 is the header line, so subtracting one gives the number of modes.
         Me.Text = "Auflistung: " + CStr(ListBox1.Items.Count - 1)
-        If ListBox1.Items.Count > 0 Then
+        If ListBox1.Items.Count > 1 Then
             ListBox1.SelectedIndex = ListBox1.Items.Count - 1
         Else
             MsgBox("Die Liste kann nicht angezeigt werden!", MsgBoxStyle.Exclamation, "FEHLER!")

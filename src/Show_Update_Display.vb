@@ -255,14 +255,14 @@ Module Show_Update_Display
             ' declares.
             DM.dmDeviceName = New [String](New [Char](31) {})
             DM.dmFormName = New [String](New [Char](31) {})
-            DM.dmDisplayFlags = Display 'DISPLAY_DEVICE_PRIMARY_DEVICE  'PrimaryScreen/Display 1 oder mehr / 2dritt 
+            DM.dmDisplayFlags = Display 'Not named in dmFields, so the driver keeps the current grayscale/interlace flags
             DM.dmPelsWidth = ResWidth '1920
             DM.dmPelsHeight = ResHeight '1200
             DM.dmBitsPerPel = Bits '32
             DM.dmDisplayFrequency = Frequenz '60
 
             ' The driver reads only the fields flagged here and ignores the rest.
-            DM.dmFields = Para_DM.DM_DISPLAYFLAGS Or Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT Or Para_DM.DM_BITSPERPEL Or Para_DM.DM_DISPLAYFREQUENCY
+            DM.dmFields = Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT Or Para_DM.DM_BITSPERPEL Or Para_DM.DM_DISPLAYFREQUENCY
             ' CDS_TEST only checks whether the mode would work and does not switch. Only a
             ' successful test leads on to the real change.
             lResult = ChangeDisplaySettings(DM, Para_CDSFlags.CDS_TEST)

@@ -1,8 +1,9 @@
 /* Stand-in for Windows' user32.dll, the display driver's interface (a device, not rebuilt here).
  * It has the two entry points that Show_Update_Display calls, on the DEVMODEA layout declared
  * there. The display's modes come from the text file named by USER32_MODES, one a line:
- * "width height bits hertz". The current mode is the first line until ChangeDisplaySettingsA
- * sets another. Built as libuser32.so, with libUser32.so linked to it. */
+ * "width height bits hertz", each in colour and not interlaced (display flags 0). The current
+ * mode is the first line until ChangeDisplaySettingsA sets another. Built as libuser32.so, with
+ * libUser32.so linked to it. */
 #include <stdio.h>
 #include <stdlib.h>
 
@@ -58,7 +59,8 @@ int ChangeDisplaySettingsA(DEVMODEA *dm, unsigned int flags)
     int mode[4], i = 0;
     while (read_mode(i++, mode))
         if (mode[0] == (int)dm->dmPelsWidth && mode[1] == (int)dm->dmPelsHeight
-            && mode[2] == dm->dmBitsPerPel && mode[3] == dm->dmDisplayFrequency) {
+            && mode[2] == dm->dmBitsPerPel && mode[3] == dm->dmDisplayFrequency
+            && !((dm->dmFields & 0x200000) && dm->dmDisplayFlags)) { /* DM_DISPLAYFLAGS */
             if (flags & 2) /* CDS_TEST */
                 return 0;
             for (i = 0; i < 4; i++)

@@ -42,6 +42,9 @@ Public Class FormTests
         Form1.Show()
         Übernehmen("800x600", "16", "60")
         Assert.Equal("800x600 16 60", Aktuell())
+        ' A display number is no grayscale or interlace flag for the driver.
+        BildschirmauflösungSettings.Show_Update_Display.ChangeResolution(1, 1024, 768, 32, 60)
+        Assert.Equal("1024x768 32 60", Aktuell())
     End Sub
 
     <Fact>
