@@ -30,7 +30,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job1_Form1_listet_jede_Auflösung_Farbtiefe_und_Frequenz_einmal()
+    Public Sub Form1_listet_jede_Auflösung_Farbtiefe_und_Frequenz_einmal()
         Form1.Show()
         Assert.Equal({"1024x768", "800x600"}, Form1.ComboBox1.Items.Cast(Of String)())
         Assert.Equal({"32", "16"}, Form1.ComboBox2.Items.Cast(Of String)())
@@ -38,7 +38,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job2_Übernehmen_setzt_den_gewählten_Modus()
+    Public Sub Übernehmen_setzt_den_gewählten_Modus()
         Form1.Show()
         Übernehmen("800x600", "16", "60")
         Assert.Equal("800x600 16 60", Aktuell())
@@ -48,7 +48,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job2_ein_fehlender_Modus_oder_ein_Feld_ohne_Zahl_ändert_nichts()
+    Public Sub Ein_fehlender_Modus_oder_ein_Feld_ohne_Zahl_ändert_nichts()
         Form1.Show()
         Dim Vorher As String = Aktuell()
         Übernehmen("640x480", "32", "60")
@@ -59,7 +59,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job3_Button7_zeigt_alle_Modi_und_blendet_sie_wieder_aus()
+    Public Sub Button7_zeigt_alle_Modi_und_blendet_sie_wieder_aus()
         Form1.Show()
         Form1.Button7.PerformClick()
         Dim Form2 As BildschirmauflösungSettings.Form2 = BildschirmauflösungSettings.My.MyProject.Forms.Form2
@@ -75,7 +75,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job4_Enter_oder_Doppelklick_auf_einer_Zeile_übernimmt_ihren_Modus()
+    Public Sub Enter_oder_Doppelklick_auf_einer_Zeile_übernimmt_ihren_Modus()
         Form1.Show()
         Form1.Button7.PerformClick()
         Dim ListBox1 As ListBox = BildschirmauflösungSettings.My.MyProject.Forms.Form2.ListBox1
@@ -93,7 +93,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub Job5_Form2_schließt_und_minimiert_sich_mit_eigenen_Knöpfen()
+    Public Sub Form2_schließt_und_minimiert_sich_mit_eigenen_Knöpfen()
         Form1.Show()
         Form1.Button7.PerformClick()
         Dim Form2 As BildschirmauflösungSettings.Form2 = BildschirmauflösungSettings.My.MyProject.Forms.Form2
