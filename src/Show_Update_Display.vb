@@ -201,13 +201,13 @@ Module Show_Update_Display
     ''' only in other fields collapse into one line.
     ''' </summary>
     Public Function GetSizes_Bits_Hertz(Optional devName As String = "") As String()
-        Dim BitsInfo As String
+        Dim AuflösungInfo As String
         Dim HzInfo As String
         Dim FarbtiefeInfo As String
-        BitsInfo = "Auflösung: "
+        AuflösungInfo = "Auflösung: "
         HzInfo = "        Hz-Frequenz: "
         FarbtiefeInfo = "        Farbtiefe: "
-        Info_Auflösung = BitsInfo
+        Info_Auflösung = AuflösungInfo
         Info_HzFrequenz = HzInfo
         Info_Farbtiefe = FarbtiefeInfo
         ' The argument is always replaced, so only the primary screen is enumerated.
@@ -218,15 +218,15 @@ Module Show_Update_Display
         DM.dmSize = CInt(Marshal.SizeOf(GetType(DEVMODEA)))
         Do While Show_Update_Display.EnumDisplaySettings(devName, DeviceMode, DM)
             Dim strX As String() = {CStr(DM.dmPelsWidth), CStr(DM.dmPelsHeight)}
-            Dim str1, str2 As String   'Hz-Frequenz, Farbtiefe
-            str1 = CStr(DM.dmDisplayFrequency)
-            str2 = CStr(DM.dmBitsPerPel)
+            Dim strHz, strFarbtiefe As String
+            strHz = CStr(DM.dmDisplayFrequency)
+            strFarbtiefe = CStr(DM.dmBitsPerPel)
             ' Form2.Übergabe splits this line on single spaces at fixed positions. "Auflösung:
             ' 800x600        Hz-Frequenz: 60        Farbtiefe: 32" puts the size at index 1, the
             ' frequency at 10 and the depth at 19. Changing a label or the eight-space gaps shifts
             ' those indices.
-            If strList.Contains(BitsInfo + strX(0) + "x" + strX(1) + HzInfo + str1 + FarbtiefeInfo + str2) = False Then
-                strList.Add(BitsInfo + strX(0) + "x" + strX(1) + HzInfo + str1 + FarbtiefeInfo + str2)
+            If strList.Contains(AuflösungInfo + strX(0) + "x" + strX(1) + HzInfo + strHz + FarbtiefeInfo + strFarbtiefe) = False Then
+                strList.Add(AuflösungInfo + strX(0) + "x" + strX(1) + HzInfo + strHz + FarbtiefeInfo + strFarbtiefe)
             End If
             DeviceMode += 1
         Loop
