@@ -23,12 +23,12 @@ Public Class Form2
             ' passed on.
             If ListBox1.SelectedIndex > 0 Then
                 'Auflösung: 800x600        Hz-Frequenz: 60        Farbtiefe: 32
-                Info_Auflösung = CType(.SelectedItem.ToString.Split(" "c)(1), String)
-                Form1.ComboBox1.Text = CStr(Info_Auflösung.ToString)
-                Info_Farbtiefe = CType(.SelectedItem.ToString.Split(" "c)(19), String)
-                Form1.ComboBox2.Text = CStr(Info_Farbtiefe.ToString)
-                Info_HzFrequenz = CType(.SelectedItem.ToString.Split(" "c)(10), String)
-                Form1.ComboBox3.Text = CStr(Info_HzFrequenz.ToString)
+                Info_Auflösung = .SelectedItem.ToString.Split(" "c)(1)
+                Form1.ComboBox1.Text = Info_Auflösung
+                Info_Farbtiefe = .SelectedItem.ToString.Split(" "c)(19)
+                Form1.ComboBox2.Text = Info_Farbtiefe
+                Info_HzFrequenz = .SelectedItem.ToString.Split(" "c)(10)
+                Form1.ComboBox3.Text = Info_HzFrequenz
                 Form1.Button4.PerformClick()
                 Form1.Button4.PerformClick()
             End If

@@ -138,7 +138,7 @@ Module Show_Update_Display
         DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
         ' dmSize has to hold the marshalled size before the first call, so the API knows how much
         ' of the structure it may fill.
-        DM.dmSize = CInt(Marshal.SizeOf(GetType(DEVMODEA)))
+        DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         ' Each pass overwrites DM. The loop stops at the first index that is refused, so a device
         ' name with no modes gives an empty array.
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
@@ -151,8 +151,8 @@ Module Show_Update_Display
         ' Duplicates are dropped here and first-seen order is kept. For example, 800x600 at 60 Hz
         ' and at 75 Hz both yield "800x600", and only the first one stays.
         For i = 0 To strList.Count - 1
-            If strListBack.Contains(strList(i).ToString) = False Then
-                strListBack.Add(strList(i).ToString)
+            If strListBack.Contains(strList(i)) = False Then
+                strListBack.Add(strList(i))
             End If
         Next
         Return strListBack.ToArray
@@ -166,7 +166,7 @@ Module Show_Update_Display
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
         DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
-        DM.dmSize = CInt(Marshal.SizeOf(GetType(DEVMODEA)))
+        DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         ' Same enumeration as GetSizes: indices count up from 0 until the call returns False.
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
             Dim str As String = CStr(DM.dmBitsPerPel)
@@ -185,7 +185,7 @@ Module Show_Update_Display
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
         DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
-        DM.dmSize = CInt(Marshal.SizeOf(GetType(DEVMODEA)))
+        DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
             Dim str As String = CStr(DM.dmDisplayFrequency)
             If Not strList.Contains(str) Then
@@ -215,7 +215,7 @@ Module Show_Update_Display
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
         DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
-        DM.dmSize = CInt(Marshal.SizeOf(GetType(DEVMODEA)))
+        DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         Do While Show_Update_Display.EnumDisplaySettings(devName, DeviceMode, DM)
             Dim strX As String() = {CStr(DM.dmPelsWidth), CStr(DM.dmPelsHeight)}
             Dim strHz, strFarbtiefe As String
@@ -247,7 +247,6 @@ Module Show_Update_Display
         Dim lresult2 As Integer
         ' Set before the enumeration call below, which reads it.
         DM.dmSize = CUShort(Marshal.SizeOf(DM))
-        Dim screen1 As Screen = Screen.PrimaryScreen
         ' Starting from the active mode means every field not named in dmFields keeps its current
         ' value.
         If EnumDisplaySettings(Nothing, Para_Enum.ENUM_CURRENT_SETTINGS, DM) Then
@@ -300,7 +299,6 @@ Module Show_Update_Display
         End If
         ResWidth = Nothing
         ResHeight = Nothing
-        screen1 = Nothing
         Bits = Nothing
         Frequenz = Nothing
         lResult = Nothing
