@@ -135,7 +135,7 @@ Module Show_Update_Display
         strList.Clear()
         strListBack.Clear()
         DeviceMode = 0
-        DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
+        DM.dmFields = Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT
         ' dmSize has to hold the marshalled size before the first call, so the API knows how much
         ' of the structure it may fill.
         DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
@@ -165,7 +165,7 @@ Module Show_Update_Display
         If gDeviceName = "" Then gDeviceName = Screen.PrimaryScreen.DeviceName
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
-        DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
+        DM.dmFields = Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT
         DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         ' Same enumeration as GetSizes: indices count up from 0 until the call returns False.
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
@@ -184,7 +184,7 @@ Module Show_Update_Display
         If gDeviceName = "" Then gDeviceName = Screen.PrimaryScreen.DeviceName
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
-        DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
+        DM.dmFields = Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT
         DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
             Dim str As String = CStr(DM.dmDisplayFrequency)
@@ -214,7 +214,7 @@ Module Show_Update_Display
         devName = Screen.PrimaryScreen.DeviceName 'Boot/Aktueller Screen
         Dim strList As New List(Of String)
         Dim DeviceMode As Integer = 0
-        DM.dmFields = DM.dmPelsWidth Or DM.dmPelsHeight
+        DM.dmFields = Para_DM.DM_PELSWIDTH Or Para_DM.DM_PELSHEIGHT
         DM.dmSize = Marshal.SizeOf(GetType(DEVMODEA))
         Do While Show_Update_Display.EnumDisplaySettings(devName, DeviceMode, DM)
             Dim strX As String() = {CStr(DM.dmPelsWidth), CStr(DM.dmPelsHeight)}
