@@ -143,13 +143,13 @@ Module Show_Update_Display
         ' name with no modes gives an empty array.
         Do While EnumDisplaySettings(gDeviceName, DeviceMode, DM)
             Dim str As String() = {CStr(DM.dmPelsWidth), CStr(DM.dmPelsHeight)}
-            If Not strList.Contains(CStr(CBool(str(0)) And Not strList.Contains(CStr(CBool(str(1)))))) Then  'Nur andere Auflösungen werden angezeigt.
+            If Not strList.Contains(str(0) + "x" + str(1)) Then  'Nur andere Auflösungen werden angezeigt.
                 strList.Add(str(0) + "x" + str(1))
             End If
             DeviceMode += 1
         Loop
-        ' Duplicates are dropped here and first-seen order is kept. For example, 800x600 at 60 Hz
-        ' and at 75 Hz both yield "800x600", and only the first one stays.
+        ' The check above already skips a size seen before (800x600 at 60 Hz and at 75 Hz give one
+        ' "800x600"), so this copy keeps strList's first-seen order as it is.
         For i = 0 To strList.Count - 1
             If strListBack.Contains(strList(i)) = False Then
                 strListBack.Add(strList(i))
